@@ -466,8 +466,9 @@ Public Class Rutinas
         Dim horaFinDescuento As String = CDate("2006-01-01 " & AdaptadorDeParametrosG.GetDataByUnParametro(5)(0).Item("Valor"))
 
         ' Dia de la semana
-        ' Domingo es 0 y sábado es 6
+        ' Lunes es 1 y domingo es 7, como en el menú
         Dim diaDeLaSemana As Integer = Now.DayOfWeek
+        If diaDeLaSemana = 0 Then diaDeLaSemana = 7
 
         ' Hora Actual del % de descuento por Horario
         Dim horaMinuto As Date = "2006-01-01 " & Right("00" & Now.Hour, 2) & ":" & Right("00" & Now.Minute, 2)

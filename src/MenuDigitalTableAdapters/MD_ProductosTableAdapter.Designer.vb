@@ -148,8 +148,8 @@ Namespace MenuDigitalTableAdapters
             Me._adapter.InsertCommand.Connection = Me.Connection
             Me._adapter.InsertCommand.CommandText = "INSERT INTO [MD_Productos] ([CodigoProductoCyravan], [NombreProducto], [Codigo"& _ 
                 "GrupoCyravan], [DescripcionProducto], [ImagenProducto], [Color], [OrdenEnPantal"& _ 
-                "la], [Inactivo]) VALUES (@CodigoProductoCyravan, @NombreProducto, @CodigoGrupoI"& _ 
-                "nfocaja, @DescripcionProducto, @ImagenProducto, @Color, @OrdenEnPantalla, @Inact"& _ 
+                "la], [Inactivo]) VALUES (@CodigoProductoCyravan, @NombreProducto, @CodigoGrupoC"& _ 
+                "yravan, @DescripcionProducto, @ImagenProducto, @Color, @OrdenEnPantalla, @Inact"& _ 
                 "ivo)"
             Me._adapter.InsertCommand.CommandType = Global.System.Data.CommandType.Text
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@CodigoProductoCyravan", Global.System.Data.SqlDbType.VarChar, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "CodigoProductoCyravan", Global.System.Data.DataRowVersion.Current, false, Nothing, "", "", ""))
