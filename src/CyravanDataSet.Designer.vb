@@ -166,7 +166,7 @@ Partial Public Class CyravanDataSet
         Private Sub InitClass()
             Me.columnIdProducto = MyBase.Columns.Add("IdProducto", GetType(Integer))
             Me.columnTipo = MyBase.Columns.Add("Tipo", GetType(Integer))
-            Me.columnDescuento = MyBase.Columns.Add("Descuento", GetType(Decimal))
+            Me.columnDescuento = MyBase.Columns.Add("Descuento", GetType(Double))
             Me.columnGratis = MyBase.Columns.Add("Gratis", GetType(Integer))
             Me.columnEnLaCompra = MyBase.Columns.Add("EnLaCompra", GetType(Integer))
         End Sub

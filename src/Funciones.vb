@@ -527,10 +527,10 @@ Public Class Funciones
     Function EliminaImagen(EstaImagen As String) As String
         Dim Salida As String = ""
         Dim detalleImagen As String = Server.MapPath("~") & dirBaseImagenes & EstaImagen
-        detalleImagen = detalleImagen.Replace("/", "\")
+        detalleImagen = detalleImagen.Replace("/", Path.DirectorySeparatorChar)
         Try
-            Dim dirImagenes As String = Path.GetFullPath((Server.MapPath("~") & dirBaseImagenes).Replace("/", "\"))
-            If Not dirImagenes.EndsWith("\") Then dirImagenes &= "\"
+            Dim dirImagenes As String = Path.GetFullPath((Server.MapPath("~") & dirBaseImagenes).Replace("/", Path.DirectorySeparatorChar))
+            If Not dirImagenes.EndsWith(Path.DirectorySeparatorChar) Then dirImagenes &= Path.DirectorySeparatorChar
             detalleImagen = Path.GetFullPath(detalleImagen)
             If detalleImagen.StartsWith(dirImagenes, StringComparison.OrdinalIgnoreCase) Then
                 File.Delete(detalleImagen)

@@ -400,7 +400,7 @@ Public Class Rutinas
                                             "</tr>" &
                                         "</tfoot>" &
                                     "</table>" &
-                                "</div> <!--- table --->"
+                                "</div> <!--- table ---></div> <!--- col --></div> <!--- row -->"
 
             If (totalPagado < Total) Then
                 laTabla = laTabla & "<div class=""row form-group"">" &

@@ -80,13 +80,13 @@ Public Class AdminTests
         Dim lista = s.Abre("Admin.aspx")
         Dim bebidas = IdDe(lista, "idgrupo", "Bebidas")
         Assert.DoesNotContain(">Postres de temporada<", lista)
-        lista = s.PostBack(s.Abre("EditaGrupo.aspx"), "EditaGrupo.aspx", "Guarda", "ABO", "O", "NombreGrupo", "Especiales",
-                           "CodigoGrupoCyravan", "PLA", "OrdenEnPantalla", "9", "Color", "#00FF00")
-        Dim id = IdDe(lista, "idgrupo", "Especiales")
+        lista = s.PostBack(s.Abre("EditaGrupo.aspx"), "EditaGrupo.aspx", "Guarda", "ABO", "O", "NombreGrupo", "Especiales de la casa",
+                           "CodigoGrupoCyravan", "ESP", "OrdenEnPantalla", "9", "Color", "#00FF00")
+        Dim id = IdDe(lista, "idgrupo", "Especiales de la casa")
         lista = s.PostBack(Edita(s, "EditaGrupo.aspx", "IdGrupo", id), "EditaGrupo.aspx", "Guarda", "NombreGrupo", "Especiales del día")
         Assert.Equal(id, IdDe(lista, "idgrupo", "Especiales del día"))
         lista = s.PostBack(Edita(s, "EditaGrupo.aspx", "IdGrupo", id), "EditaGrupo.aspx", "Borra")
-        Assert.DoesNotContain("Especiales", lista)
+        Assert.DoesNotContain("Especiales del día", lista)
 
         s.PostBack(Edita(s, "EditaGrupo.aspx", "IdGrupo", bebidas), "EditaGrupo.aspx", "Guarda", "NombreGrupo", "Bebidas frías", "ABO", "O")
         Assert.Contains("Bebidas frías", s.Abre("Default.aspx"))

@@ -6,7 +6,7 @@ Public Class MenuYMesaTests
 
     Private Shared Function EnLaMesa(idMesa As Integer) As Sitio
         Dim s As New Sitio()
-        Assert.Contains("Su Mesa", s.Abre("Default.aspx?IdMesa=" & idMesa))
+        Assert.Contains("encabezadoMesa", s.Abre("Default.aspx?IdMesa=" & idMesa))
         Return s
     End Function
 
@@ -44,7 +44,7 @@ Public Class MenuYMesaTests
         Assert.Contains("Mesa: 1", menu)
         For Each otra In {"4", "99"}
             Dim pagina = New Sitio().Abre("Default.aspx?IdMesa=" & otra)
-            Assert.DoesNotContain("Su Mesa", pagina)
+            Assert.DoesNotContain("encabezadoMesa", pagina)
             Assert.DoesNotContain("name=""ordenar""", pagina)
         Next
     End Sub
@@ -55,7 +55,7 @@ Public Class MenuYMesaTests
         For Each mala In {"2-XXXX", "abc", "x-M3X9", "4-Z8W1"}
             Assert.StartsWith("Error:", s.Rutina("checaClave", "Clave", mala))
         Next
-        Assert.DoesNotContain("Su Mesa", s.Abre("Default.aspx"))
+        Assert.DoesNotContain("encabezadoMesa", s.Abre("Default.aspx"))
         Assert.Equal("", s.Rutina("checaClave", "Clave", "2-M3X9"))
         Assert.Contains("Mesa: 2", s.Abre("Default.aspx"))
     End Sub

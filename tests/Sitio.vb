@@ -42,7 +42,7 @@ Public Class Sitio
     End Function
 
     Public Function EntraAdmin(Optional password As String = "admin123") As String
-        Return PostBack(Abre("Admin.aspx"), "Admin.aspx", "Entra", "Password", password)
+        Return PostBack(Abre("Admin.aspx"), "Admin.aspx", "Entrar", "Clave", password)
     End Function
 
     ' Posts a Web Forms page back: its hidden fields, the named controls (by their ID) and the button pressed.

@@ -30,7 +30,8 @@ Namespace My
          Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1,14330;Initial Catalog=Cyravan;User ID=cybemex;Password=cybemex;Encrypt=false")>
         Public ReadOnly Property CyravanConnectionString() As String
             Get
-                Return CType(Me("CyravanConnectionString"), String)
+                ' The one value in Web.config's connectionStrings, the one the table adapters read too.
+                Return Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString
             End Get
         End Property
     End Class

@@ -23,7 +23,7 @@ CREATE TABLE ProductosGrupoPaquete (IdGrupoPaquete int, IdProducto int);
 CREATE TABLE GruposModificadores (IdGrupoModificador int PRIMARY KEY, NombreGrupo varchar(50), Minimo int, Maximo int);
 CREATE TABLE Modificadores (CodigoModificador varchar(10) PRIMARY KEY, IdGrupoModificador int, Descripcion varchar(50), Precio money);
 CREATE TABLE ModificadoresProductos (IdProducto int, IdGrupoModificador int);
-CREATE TABLE DescuentosPorHorario (IdDescuento int PRIMARY KEY, IdProducto int, Tipo int, Descuento money, Gratis int, EnLaCompra int,
+CREATE TABLE DescuentosPorHorario (IdDescuento int PRIMARY KEY, IdProducto int, Tipo int, Descuento float, Gratis int, EnLaCompra int,
   HoraInicial datetime, HoraFinal datetime, DiasActivos varchar(7));
 CREATE TABLE Mesas (IdMesa int PRIMARY KEY, Mesa varchar(10), Personas int, IdEmpleado int, StatusMesa int, Clave varchar(10),
   Total money, IdPrecioEspecial int, IdCaja int);
@@ -54,7 +54,8 @@ INSERT INTO GrupoProductos VALUES
   (3, 'BEB', 'Bebidas', 'B', 1, NULL, 0, NULL, NULL, NULL),
   (4, 'DES', 'Desayunos', 'A', 3, NULL, 0, '2006-01-01 07:00:00', '2006-01-01 11:59:00', '1111100'),
   (5, 'PAQ', 'Paquetes', 'A', 4, NULL, 0, NULL, NULL, NULL),
-  (6, 'POS', 'Postres de temporada', 'O', 5, NULL, 1, NULL, NULL, NULL);
+  (6, 'POS', 'Postres de temporada', 'O', 5, NULL, 1, NULL, NULL, NULL),
+  (7, 'ESP', 'Especiales', 'A', 6, NULL, 0, NULL, NULL, NULL);
 INSERT INTO Productos VALUES
   (1, 'E01', 'Guacamole', 1, 85, 0.16, 0, 0, 0, 1, NULL),
   (2, 'E02', 'Nachos', 1, 95, 0.16, 0, 0, 0, 2, NULL),

@@ -1,0 +1,1 @@
+<%@ Page Language="vb" AutoEventWireup="false" CodeBehind="Rutinas.aspx.vb" Inherits="CybeMex.Rutinas" %>
