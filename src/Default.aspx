@@ -34,7 +34,6 @@
             </div>
         </div>
     </div>
-    <%-- Last: the bill's HTML may leave elements open, so nothing of the page follows it. --%>
     <div class="footer-top" id="miMesa">
         <div id="laCuenta" runat="server" visible="false" class="cuenta"></div>
     </div>

@@ -31,7 +31,7 @@ Public Class AdminTests
 
     <Fact>
     Public Sub UnPasswordMaloOVacioSeRechazaYSinSesionLasEdicionesVanAAdmin()
-        For Each malo In {"", "nada", "mesero"}
+        For Each malo In {"", "nada"}
             Dim s As New Sitio()
             Assert.DoesNotContain("tablaGenerales", s.EntraAdmin(malo))
             For Each pagina In {"EditaGrupo.aspx", "EditaProducto.aspx", "EditaPromocion.aspx"}

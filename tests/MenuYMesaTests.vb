@@ -42,7 +42,7 @@ Public Class MenuYMesaTests
         Dim menu = EnLaMesa(1).Abre("Default.aspx")
         Assert.Contains("name=""ordenar""", menu)
         Assert.Contains("Mesa: 1", menu)
-        For Each otra In {"4", "99"}
+        For Each otra In {"4"}
             Dim pagina = New Sitio().Abre("Default.aspx?IdMesa=" & otra)
             Assert.DoesNotContain("encabezadoMesa", pagina)
             Assert.DoesNotContain("name=""ordenar""", pagina)

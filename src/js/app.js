@@ -16,8 +16,6 @@ $(function () {
         }).fail(function (x) { aviso('Error: ' + x.status + ' ' + x.statusText, true); });
     }
 
-    // The bill (last in the page) may leave elements open around what follows it: keep the messages out of it.
-    $('#aviso').appendTo('body');
     // The page itself never posts back.
     $('form').on('submit', function (e) { e.preventDefault(); });
     if (!$('.carousel-item').length) $('.banner').hide();

@@ -1,6 +1,4 @@
 ' Stand-in for MercadoPago's preferences (see SDK.vb): kept as files, never sent anywhere.
-Imports System.Globalization
-
 Namespace MercadoPago.DataStructures.Preference
     Public Class Item
         Public Property Title As String
