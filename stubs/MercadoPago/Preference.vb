@@ -1,4 +1,5 @@
 ' Stand-in for MercadoPago's preferences (see SDK.vb): kept as files, never sent anywhere.
+
 Namespace MercadoPago.DataStructures.Preference
     Public Class Item
         Public Property Title As String
