@@ -844,27 +844,48 @@ End Class
 
 Namespace CyravanDataSetTableAdapters
 
-    Partial Public Class MesasTableAdapter
+    ' What the adapters share: one connection to CyravanConnectionString, the data adapter and the commands.
+    Public MustInherit Class CyravanTableAdapter
         Inherits ComponentModel.Component
 
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Protected ReadOnly _connection As New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
+        Protected ReadOnly _adapter As New SqlClient.SqlDataAdapter()
+        Protected _commandCollection() As SqlClient.SqlCommand
+
+        ' Empties dataTable and fills it from the command, its parameters taking the values in order.
+        Protected Function Llena(ByVal dataTable As DataTable, ByVal command As SqlClient.SqlCommand, ByVal ParamArray valores() As Object) As Integer
+            Me._adapter.SelectCommand = command
+            PonValores(command, valores)
+            dataTable.Clear
+            Return Me._adapter.Fill(dataTable)
+        End Function
+
+        ' Runs the command, its parameters taking the values in order: the first value read (Nothing for NULL) or the rows affected.
+        Protected Shared Function Ejecuta(ByVal command As SqlClient.SqlCommand, ByVal escalar As Boolean, ByVal ParamArray valores() As Object) As Object
+            PonValores(command, valores)
+            command.Connection.Open()
+            Try
+                If Not escalar Then Return command.ExecuteNonQuery
+                Dim returnValue As Object = command.ExecuteScalar
+                If returnValue Is DBNull.Value Then Return Nothing
+                Return returnValue
+            Finally
+                command.Connection.Close()
+            End Try
+        End Function
+
+        Private Shared Sub PonValores(ByVal command As SqlClient.SqlCommand, ByVal valores() As Object)
+            For k As Integer = 0 To valores.Length - 1
+                command.Parameters(k).Value = If(valores(k), DBNull.Value)
+            Next
+        End Sub
+    End Class
+
+    Partial Public Class MesasTableAdapter
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "Mesas")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -880,47 +901,19 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function FillByUnIdMesa(ByVal dataTable As CyravanDataSet.MesasDataTable, ByVal IdMesa As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            Me._adapter.SelectCommand.Parameters(0).Value = IdMesa
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0), IdMesa)
         End Function
 
         Public Overloads Overridable Function ScalarQueryChecaMesa(ByVal IdMesa As Integer) As Object
-            Dim command As SqlClient.SqlCommand = Me._commandCollection(1)
-            command.Parameters(0).Value = IdMesa
-            command.Connection.Open()
-            Try
-                Dim returnValue As Object = command.ExecuteScalar
-                If ((returnValue Is Nothing) OrElse (returnValue Is DBNull.Value)) Then Return Nothing
-                Return returnValue
-            Finally
-                command.Connection.Close()
-            End Try
+            Return Ejecuta(Me._commandCollection(1), True, IdMesa)
         End Function
     End Class
 
     Partial Public Class ParametrosTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "Parametros")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -934,48 +927,25 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function Fill(ByVal dataTable As CyravanDataSet.ParametrosDataTable) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0))
         End Function
 
         Public Overloads Overridable Function FillByUnParametro(ByVal dataTable As CyravanDataSet.ParametrosDataTable, ByVal IdParametro As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(1)
-            Me._adapter.SelectCommand.Parameters(0).Value = IdParametro
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(1), IdParametro)
         End Function
 
         Public Overloads Overridable Function GetDataByUnParametro(ByVal IdParametro As Integer) As CyravanDataSet.ParametrosDataTable
-            Me._adapter.SelectCommand = Me._commandCollection(1)
-            Me._adapter.SelectCommand.Parameters(0).Value = IdParametro
             Dim dataTable As New CyravanDataSet.ParametrosDataTable()
-            Me._adapter.Fill(dataTable)
+            Me.Llena(dataTable, Me._commandCollection(1), IdParametro)
             Return dataTable
         End Function
     End Class
 
     Partial Public Class DescuentosPorHorarioTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "DescuentosPorHorario")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -999,50 +969,29 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function Fill(ByVal dataTable As CyravanDataSet.DescuentosPorHorarioDataTable, ByVal Ahorita As Date, ByVal DiaDeLaSemana As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            Me._adapter.SelectCommand.Parameters(0).Value = Ahorita
-            Me._adapter.SelectCommand.Parameters(1).Value = DiaDeLaSemana
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0), Ahorita, DiaDeLaSemana)
         End Function
 
         Public Overloads Overridable Function FillByUnProducto(ByVal dataTable As CyravanDataSet.DescuentosPorHorarioDataTable, ByVal Ahorita As Date, ByVal DiaDeLaSemana As Integer, ByVal IdProducto As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(1)
-            Me._adapter.SelectCommand.Parameters(0).Value = Ahorita
-            Me._adapter.SelectCommand.Parameters(1).Value = DiaDeLaSemana
-            Me._adapter.SelectCommand.Parameters(2).Value = IdProducto
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(1), Ahorita, DiaDeLaSemana, IdProducto)
         End Function
     End Class
 
     Partial Public Class MesasBloqueadasTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
             Me.InitAdapter()
             Me.InitCommandCollection()
         End Sub
 
         Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "MesasBloqueadas")
-            Me._adapter.TableMappings.Add(tableMapping)
             Me._adapter.DeleteCommand = New SqlClient.SqlCommand("DELETE FROM MesasBloqueadas " & _
                 "WHERE IdMesa = @IdMesa", Me._connection)
             Me._adapter.DeleteCommand.Parameters.Add("@IdMesa", SqlDbType.Int)
             Me._adapter.InsertCommand = New SqlClient.SqlCommand("INSERT INTO MesasBloqueadas (IdMesa) " & _
                 "VALUES (@IdMesa)", Me._connection)
             Me._adapter.InsertCommand.Parameters.Add("@IdMesa", SqlDbType.Int)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -1054,62 +1003,25 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function EstaBloqueadaLaMesa(ByVal IdMesa As Integer) As Nullable(Of Integer)
-            Dim command As SqlClient.SqlCommand = Me._commandCollection(0)
-            command.Parameters(0).Value = IdMesa
-            command.Connection.Open()
-            Try
-                Dim returnValue As Object = command.ExecuteScalar
-                If ((returnValue Is Nothing) OrElse (returnValue Is DBNull.Value)) Then Return Nothing
-                Return CType(returnValue,Integer)
-            Finally
-                command.Connection.Close()
-            End Try
+            Dim returnValue As Object = Ejecuta(Me._commandCollection(0), True, IdMesa)
+            If returnValue Is Nothing Then Return Nothing
+            Return CType(returnValue, Integer)
         End Function
 
         Public Overloads Overridable Function Insert(ByVal IdMesa As Integer) As Integer
-            Dim command As SqlClient.SqlCommand = Me._adapter.InsertCommand
-            command.Parameters(0).Value = IdMesa
-            command.Connection.Open()
-            Try
-                Return command.ExecuteNonQuery
-            Finally
-                command.Connection.Close()
-            End Try
+            Return Ejecuta(Me._adapter.InsertCommand, False, IdMesa)
         End Function
 
         Public Overloads Overridable Function Delete(ByVal IdMesa As Integer) As Integer
-            Dim command As SqlClient.SqlCommand = Me._adapter.DeleteCommand
-            command.Parameters(0).Value = IdMesa
-            command.Connection.Open()
-            Try
-                Return command.ExecuteNonQuery
-            Finally
-                command.Connection.Close()
-            End Try
+            Return Ejecuta(Me._adapter.DeleteCommand, False, IdMesa)
         End Function
     End Class
 
     Partial Public Class FPagosTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "FPagos")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -1121,28 +1033,18 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function FillByCodigo(ByVal dataTable As CyravanDataSet.FPagosDataTable, ByVal Codigo As String) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            Me._adapter.SelectCommand.Parameters(0).Value = If(CObj(Codigo), DBNull.Value)
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0), Codigo)
         End Function
     End Class
 
     Partial Public Class PagosTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
             Me.InitAdapter()
         End Sub
 
         Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "Pagos")
-            Me._adapter.TableMappings.Add(tableMapping)
             Me._adapter.InsertCommand = New SqlClient.SqlCommand("INSERT INTO Pagos (IdMesa, IdFPago, Monto, Propina, Fecha, Cambio, Comision, Descuento, " & _
                 "Cortesia, Banco, Tarjeta, Autorizacion, Referencia, Cancelado, Aplicado, IdCaja) " & _
                 "VALUES (@IdMesa, @IdFPago, @Monto, @Propina, @Fecha, @Cambio, @Comision, @Descuento, " & _
@@ -1165,58 +1067,16 @@ Namespace CyravanDataSetTableAdapters
             Me._adapter.InsertCommand.Parameters.Add("@IdCaja", SqlDbType.Int)
         End Sub
 
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
-        End Sub
-
         Public Overloads Overridable Function Insert(ByVal IdMesa As Integer, ByVal IdFPago As Short, ByVal Monto As Decimal, ByVal Propina As Decimal, ByVal Fecha As Date, ByVal Cambio As Decimal, ByVal Comision As Decimal, ByVal Descuento As Decimal, ByVal Cortesia As Decimal, ByVal Banco As String, ByVal Tarjeta As String, ByVal Autorizacion As String, ByVal Referencia As String, ByVal Cancelado As Boolean, ByVal Aplicado As Boolean, ByVal IdCaja As Integer) As Integer
-            Dim command As SqlClient.SqlCommand = Me._adapter.InsertCommand
-            command.Parameters(0).Value = IdMesa
-            command.Parameters(1).Value = IdFPago
-            command.Parameters(2).Value = Monto
-            command.Parameters(3).Value = Propina
-            command.Parameters(4).Value = Fecha
-            command.Parameters(5).Value = Cambio
-            command.Parameters(6).Value = Comision
-            command.Parameters(7).Value = Descuento
-            command.Parameters(8).Value = Cortesia
-            command.Parameters(9).Value = If(CObj(Banco), DBNull.Value)
-            command.Parameters(10).Value = If(CObj(Tarjeta), DBNull.Value)
-            command.Parameters(11).Value = If(CObj(Autorizacion), DBNull.Value)
-            command.Parameters(12).Value = If(CObj(Referencia), DBNull.Value)
-            command.Parameters(13).Value = Cancelado
-            command.Parameters(14).Value = Aplicado
-            command.Parameters(15).Value = IdCaja
-            command.Connection.Open()
-            Try
-                Return command.ExecuteNonQuery
-            Finally
-                command.Connection.Close()
-            End Try
+            Return Ejecuta(Me._adapter.InsertCommand, False, IdMesa, IdFPago, Monto, Propina, Fecha, Cambio, Comision, Descuento, Cortesia, Banco, Tarjeta, Autorizacion, Referencia, Cancelado, Aplicado, IdCaja)
         End Function
     End Class
 
     Partial Public Class GrupoProductosTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "GrupoProductos")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -1228,33 +1088,15 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function Fill(ByVal dataTable As CyravanDataSet.GrupoProductosDataTable) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0))
         End Function
     End Class
 
     Partial Public Class productosTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "productos")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -1272,40 +1114,19 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function Fill(ByVal dataTable As CyravanDataSet.productosDataTable) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0))
         End Function
 
         Public Overloads Overridable Function FillByUnProducto(ByVal dataTable As CyravanDataSet.productosDataTable, ByVal IdProducto As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(1)
-            Me._adapter.SelectCommand.Parameters(0).Value = IdProducto
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(1), IdProducto)
         End Function
     End Class
 
     Partial Public Class ProductosDePaqueteTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "ProductosDePaquete")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -1320,34 +1141,15 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function Fill(ByVal dataTable As CyravanDataSet.ProductosDePaqueteDataTable, ByVal IdProducto As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            Me._adapter.SelectCommand.Parameters(0).Value = IdProducto
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0), IdProducto)
         End Function
     End Class
 
     Partial Public Class ModificadoresDeUnProductoTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "ModificadoresDeUnProducto")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -1362,34 +1164,15 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function Fill(ByVal dataTable As CyravanDataSet.ModificadoresDeUnProductoDataTable, ByVal IdProducto As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            Me._adapter.SelectCommand.Parameters(0).Value = IdProducto
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0), IdProducto)
         End Function
     End Class
 
     Partial Public Class UnaMesaTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "UnaMesa")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -1407,34 +1190,15 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function Fill(ByVal dataTable As CyravanDataSet.UnaMesaDataTable, ByVal IdMesa As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            Me._adapter.SelectCommand.Parameters(0).Value = IdMesa
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0), IdMesa)
         End Function
     End Class
 
     Partial Public Class PagosDeUnaMesaTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _adapter As SqlClient.SqlDataAdapter
-        Private _connection As SqlClient.SqlConnection
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
-            Me.InitConnection()
-            Me.InitAdapter()
             Me.InitCommandCollection()
-        End Sub
-
-        Private Sub InitAdapter()
-            Me._adapter = New SqlClient.SqlDataAdapter()
-            Dim tableMapping As New Common.DataTableMapping("Table", "PagosDeUnaMesa")
-            Me._adapter.TableMappings.Add(tableMapping)
-        End Sub
-
-        Private Sub InitConnection()
-            Me._connection = New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString)
         End Sub
 
         Private Sub InitCommandCollection()
@@ -1448,17 +1212,12 @@ Namespace CyravanDataSetTableAdapters
         End Sub
 
         Public Overloads Overridable Function Fill(ByVal dataTable As CyravanDataSet.PagosDeUnaMesaDataTable, ByVal IdMesa As Integer) As Integer
-            Me._adapter.SelectCommand = Me._commandCollection(0)
-            Me._adapter.SelectCommand.Parameters(0).Value = IdMesa
-            dataTable.Clear
-            Return Me._adapter.Fill(dataTable)
+            Return Me.Llena(dataTable, Me._commandCollection(0), IdMesa)
         End Function
     End Class
 
     Partial Public Class QueriesTableAdapter
-        Inherits ComponentModel.Component
-
-        Private _commandCollection() As SqlClient.SqlCommand
+        Inherits CyravanTableAdapter
 
         Public Sub New()
             Me.InitCommandCollection()
@@ -1468,19 +1227,12 @@ Namespace CyravanDataSetTableAdapters
             Me._commandCollection = New SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New SqlClient.SqlCommand("UPDATE Mesas " & _
                 "SET Total = (SELECT COALESCE(SUM(Monto), 0) FROM Comandas WHERE IdMesa = @IdMesa) " & _
-                "WHERE IdMesa = @IdMesa", New SqlClient.SqlConnection(Global.System.Configuration.ConfigurationManager.ConnectionStrings("CyravanConnectionString").ConnectionString))
+                "WHERE IdMesa = @IdMesa", Me._connection)
             Me._commandCollection(0).Parameters.Add("@IdMesa", SqlDbType.Int)
         End Sub
 
         Public Overloads Overridable Function SumaMesa(ByVal IdMesa As Integer) As Integer
-            Dim command As SqlClient.SqlCommand = Me._commandCollection(0)
-            command.Parameters(0).Value = IdMesa
-            command.Connection.Open()
-            Try
-                Return command.ExecuteNonQuery
-            Finally
-                command.Connection.Close()
-            End Try
+            Return Ejecuta(Me._commandCollection(0), False, IdMesa)
         End Function
     End Class
 
