@@ -21,13 +21,13 @@ Public Class AdminMaster
             Version.InnerHtml = F.ChecaVersion
 
             Dim ImagenLogo As String = ""
-            ' A failed lookup is ignored; the empty name then selects the default image.
+            ' A failed or empty lookup selects the default image.
             Try
                 ImagenLogo = ta.UnParametroPorNombreCorto("Logo")
             Catch ex As Exception
 
             End Try
-            If ImagenLogo.Length = 0 Then
+            If String.IsNullOrEmpty(ImagenLogo) Then
                 ImagenLogo = "sinImagen.jpg"
             End If
             logo.Src = F.dirBaseImagenes & ImagenLogo

@@ -48,42 +48,42 @@ Public Class _Default
 
             Dim pfunciones As New Funciones
             pfunciones.Actualizacion()
-
-            Dim TaMD_Generales As New CybeMex.MenuDigitalTableAdapters.MD_GeneralesTableAdapter
-            Dim TbMD_Generales As New MenuDigital.MD_GeneralesDataTable
-            TaMD_Generales.Fill(TbMD_Generales)
-
-            Dim style As New HtmlGenericControl
-            style.TagName = "style"
-            style.Attributes.Add("type", "text/css")
-            style.InnerHtml = ""
-            For Each unRenglon As MenuDigital.MD_GeneralesRow In TbMD_Generales.Rows
-                If unRenglon.Valor.Length > 0 Then
-                    Select Case unRenglon.NombreCorto
-                        Case "BProm"
-                            style.InnerHtml += ".banner { background: " + unRenglon.Valor + "; }" & vbCrLf
-                        Case "TProm"
-                            style.InnerHtml += ".carousel-caption { color: " + unRenglon.Valor + "; }" & vbCrLf
-                        Case "BGrup"
-                            style.InnerHtml += ".nombreGrupo a div { background: " + unRenglon.Valor + "; }" & vbCrLf
-                            style.InnerHtml += ".nombreGrupo a { background: " + unRenglon.Valor + "; }" & vbCrLf
-                        Case "TGrup"
-                            style.InnerHtml += ".nombreGrupo a div { color: " + unRenglon.Valor + " !important; }" & vbCrLf
-                        Case "BProd"
-                            style.InnerHtml += ".content-middle { background: " + unRenglon.Valor + "; }" & vbCrLf
-                        Case "TProd"
-                            style.InnerHtml += ".content-middle { color: " + unRenglon.Valor + "; }" & vbCrLf
-                        Case "BMesa"
-                            style.InnerHtml += ".footer-top { background: " + unRenglon.Valor + "; }" & vbCrLf
-                        Case "TMesa"
-                            style.InnerHtml += "#miMesa { color: " + unRenglon.Valor + "; }" & vbCrLf
-                        Case "TipoG"
-                            formatoGrupos = unRenglon.Valor
-                    End Select
-                End If
-            Next
-            Me.Page.Header.Controls.Add(style)
         End If
+
+        Dim TaMD_Generales As New CybeMex.MenuDigitalTableAdapters.MD_GeneralesTableAdapter
+        Dim TbMD_Generales As New MenuDigital.MD_GeneralesDataTable
+        TaMD_Generales.Fill(TbMD_Generales)
+
+        Dim style As New HtmlGenericControl
+        style.TagName = "style"
+        style.Attributes.Add("type", "text/css")
+        style.InnerHtml = ""
+        For Each unRenglon As MenuDigital.MD_GeneralesRow In TbMD_Generales.Rows
+            If unRenglon.Valor.Length > 0 Then
+                Select Case unRenglon.NombreCorto
+                    Case "BProm"
+                        style.InnerHtml += ".banner { background: " + unRenglon.Valor + "; }" & vbCrLf
+                    Case "TProm"
+                        style.InnerHtml += ".carousel-caption { color: " + unRenglon.Valor + "; }" & vbCrLf
+                    Case "BGrup"
+                        style.InnerHtml += ".nombreGrupo a div { background: " + unRenglon.Valor + "; }" & vbCrLf
+                        style.InnerHtml += ".nombreGrupo a { background: " + unRenglon.Valor + "; }" & vbCrLf
+                    Case "TGrup"
+                        style.InnerHtml += ".nombreGrupo a div { color: " + unRenglon.Valor + " !important; }" & vbCrLf
+                    Case "BProd"
+                        style.InnerHtml += ".content-middle { background: " + unRenglon.Valor + "; }" & vbCrLf
+                    Case "TProd"
+                        style.InnerHtml += ".content-middle { color: " + unRenglon.Valor + "; }" & vbCrLf
+                    Case "BMesa"
+                        style.InnerHtml += ".footer-top { background: " + unRenglon.Valor + "; }" & vbCrLf
+                    Case "TMesa"
+                        style.InnerHtml += "#miMesa { color: " + unRenglon.Valor + "; }" & vbCrLf
+                    Case "TipoG"
+                        formatoGrupos = unRenglon.Valor
+                End Select
+            End If
+        Next
+        Me.Page.Header.Controls.Add(style)
 
         Promos()
         menu.InnerHtml = "<div class=""wrap""><h2>Menú</h2><p>Seleccione su platillo</p>" &
@@ -310,9 +310,12 @@ Public Class _Default
             textoHtml += "</a></div> <!--- card --->"
             textoHtml += "</div> <!--- col --->"
         Next
-        textoHtml += "</div> <!--- col -->"
-        textoHtml += "</div> <!-- row -->"
-        textoHtml += "</div> <!-- row -->"
+        If codigoGrupoCyravan.Length > 0 Then
+            textoHtml += "</div> <!--- col -->"
+            textoHtml += "</div> <!-- row -->"
+            textoHtml += "</div> <!-- row -->"
+        End If
+        textoHtml += "</div> <!-- productos -->"
 
         menu.InnerHtml += textoHtml
 
@@ -335,17 +338,19 @@ Public Class _Default
             filters.Add("id", collectionID.Trim())
 
             Dim pagos As New List(Of Payment)
+            MercadoPago.SDK.AccessToken = New CybeMex.CyravanDataSetTableAdapters.ParametrosTableAdapter().GetDataByUnParametro(402)(0)("Valor")
             Try
                 pagos = Payment.Search(filters)
             Catch ex As Exception
                 pagos = New List(Of Payment)
             End Try
             Dim elPago As Payment
-            If pagos.Count > 0 Then
+            ' Solo un pago aprobado de esta mesa
+            If pagos.Count > 0 AndAlso pagos(0).Status = MercadoPago.Common.PaymentStatus.approved AndAlso pagos(0).ExternalReference = "MD" & elIdMesa Then
                 elPago = pagos.Item(0)
                 ' Lee los datos que se grabaron en la generación de la preferencia
                 Dim laPreferencia As Resources.Preference = Preference.FindById(preferenceID)
-                If Not laPreferencia Is Nothing Then
+                If Not laPreferencia Is Nothing AndAlso laPreferencia.ExternalReference = elPago.ExternalReference Then
 
                     Dim importeProductos As Double = 0
                     Dim importePropina As Double = 0
@@ -360,38 +365,41 @@ Public Class _Default
                     Dim taCyravan_Mesas As New CybeMex.CyravanDataSetTableAdapters.MesasTableAdapter
                     Dim tbCyravan_Mesas As New CyravanDataSet.MesasDataTable
                     taCyravan_Mesas.FillByUnIdMesa(tbCyravan_Mesas, elIdMesa)
-                    If ta_Cyravan_MesasBloqueadas.EstaBloqueadaLaMesa(elIdMesa) = 0 Then
+                    Dim laBloqueoAqui As Boolean = ta_Cyravan_MesasBloqueadas.EstaBloqueadaLaMesa(elIdMesa) = 0
+                    If laBloqueoAqui Then
                         ta_Cyravan_MesasBloqueadas.Insert(elIdMesa)
                     End If
+                    Try
+                        Dim ta_Parametros As New CybeMex.CyravanDataSetTableAdapters.ParametrosTableAdapter
+                        Dim tbParametros As New CyravanDataSet.ParametrosDataTable
+                        ta_Parametros.FillByUnParametro(tbParametros, 404)
+                        Dim Ta_Cyravan_FPagos As New CybeMex.CyravanDataSetTableAdapters.FPagosTableAdapter
+                        Dim Tb_Cyravan_FPagos As New CyravanDataSet.FPagosDataTable
+                        Dim TaCyravan_Pagos As New CybeMex.CyravanDataSetTableAdapters.PagosTableAdapter
+                        Ta_Cyravan_FPagos.FillByCodigo(Tb_Cyravan_FPagos, CType(tbParametros.Rows(0)("Valor"), String))
+                        Dim renglon As DataRow = Tb_Cyravan_FPagos.Rows(0)
+                        TaCyravan_Pagos.Insert(elIdMesa,
+                            CType(renglon("IdFPago"), Int16),
+                            importeProductos,
+                            importePropina,
+                            Now,
+                            0,
+                            0,
+                            0,
+                            0,
+                            "MercadoPago",
+                            "",
+                            "",
+                            Right(elPago.Id.Value, 10),
+                            0, 1,
+                            CType(tbCyravan_Mesas.Rows(0)("IdCaja"), Integer))
 
-                    Dim ta_Parametros As New CybeMex.CyravanDataSetTableAdapters.ParametrosTableAdapter
-                    Dim tbParametros As New CyravanDataSet.ParametrosDataTable
-                    ta_Parametros.FillByUnParametro(tbParametros, 404)
-                    Dim Ta_Cyravan_FPagos As New CybeMex.CyravanDataSetTableAdapters.FPagosTableAdapter
-                    Dim Tb_Cyravan_FPagos As New CyravanDataSet.FPagosDataTable
-                    Dim TaCyravan_Pagos As New CybeMex.CyravanDataSetTableAdapters.PagosTableAdapter
-                    Ta_Cyravan_FPagos.FillByCodigo(Tb_Cyravan_FPagos, CType(tbParametros.Rows(0)("Valor"), String))
-                    Dim renglon As DataRow = Tb_Cyravan_FPagos.Rows(0)
-                    TaCyravan_Pagos.Insert(elIdMesa,
-                        CType(renglon("IdFPago"), Int16),
-                        importeProductos,
-                        importePropina,
-                        Now,
-                        0,
-                        0,
-                        0,
-                        0,
-                        "MercadoPago",
-                        "",
-                        "",
-                        Right(elPago.Id.Value, 10),
-                        0, 1,
-                        CType(tbCyravan_Mesas.Rows(0)("IdCaja"), Integer))
+                        Session("md_ultimoCollectionID") = collectionID
+                        renglon = Nothing
 
-                    Session("md_ultimoCollectionID") = collectionID
-                    renglon = Nothing
-
-                    ta_Cyravan_MesasBloqueadas.Delete(elIdMesa)
+                    Finally
+                        If laBloqueoAqui Then ta_Cyravan_MesasBloqueadas.Delete(elIdMesa)
+                    End Try
                 End If
             End If
         End If

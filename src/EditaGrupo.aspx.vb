@@ -32,6 +32,7 @@ Public Class EditaGrupo
                 gruposTA.FillByUnGrupo(gruposDT, esteIdGrupo)
                 Dim n As Integer = gruposDT.Rows.Count
                 ' There must be a row for this id, because Rows(0) throws on an empty table.
+                If n = 0 Then Response.Redirect("~/Admin.aspx#grupos") : Exit Sub
                 With gruposDT.Rows(0)
                     NombreGrupo.Text = .Item("NombreGrupo").ToString
                     ABO.SelectedValue = .Item("ABO").ToString
@@ -43,10 +44,10 @@ Public Class EditaGrupo
                     ' has none.
                     If Not IsDBNull(generalesDT.FindByIdGeneral(4).Item("Valor")) Then suColor = generalesDT.FindByIdGeneral(4).Item("Valor")
                     If Not IsDBNull(.Item("Color")) Then
-                        ' Color is stored as a number and shown as "#" plus its hex digits, for
-                        ' example 16711680 gives "#FF0000". Hex does not pad, so 255 gives "#FF".
+                        ' Color is stored as a number and shown as "#" plus its six hex digits, for
+                        ' example 16711680 gives "#FF0000" and 255 gives "#0000FF".
                         ' If the conversion fails, the default colour stays.
-                        Try : suColor = "#" & Hex(.Item("Color")) : Catch ex As Exception : End Try
+                        Try : suColor = "#" & Hex(.Item("Color")).PadLeft(6, "0"c) : Catch ex As Exception : End Try
                     End If
                     Color.Text = suColor
                     Imagen.ImageUrl = ""

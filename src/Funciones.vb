@@ -20,6 +20,7 @@ Public Class Funciones
     Public dirBaseImagenes As String = "Imagenes/"
     Private laImagen As String = ""
     Private elColor As String = ""
+    Private huboError As Boolean = False
 
     Public ReadOnly Property ChecaVersion As String
         Get
@@ -29,15 +30,16 @@ Public Class Funciones
             Dim uri As String = "http://updates.example/ICEnSuMesa/Version.xml"
             If My.Computer.Network.IsAvailable Then
                 Try
-                    Dim xmlReader As XmlReader = XmlReader.Create(uri)
-                    While xmlReader.Read()
-                        If xmlReader.IsStartElement() AndAlso Not xmlReader.IsEmptyElement Then
-                            xmlReader.Read()
-                            xmlReader.IsStartElement()
-                            laVersion = xmlReader.ReadString()
-                            laVersion = laVersion.Trim
-                        End If
-                    End While
+                    Using xmlReader As XmlReader = XmlReader.Create(uri)
+                        While xmlReader.Read()
+                            If xmlReader.IsStartElement() AndAlso Not xmlReader.IsEmptyElement Then
+                                xmlReader.Read()
+                                xmlReader.IsStartElement()
+                                laVersion = xmlReader.ReadString()
+                                laVersion = laVersion.Trim
+                            End If
+                        End While
+                    End Using
                 Catch ex As Exception
 
                 End Try
@@ -66,11 +68,13 @@ Public Class Funciones
         End Get
     End Property
 
+    ' Tras un error no se ejecuta nada más, así que la versión no avanza y se reintenta en la siguiente carga
     Sub Ejecuta(ByRef comando As SqlCommand, Mensaje As String)
+        If huboError Then Exit Sub
         Try
             comando.ExecuteNonQuery()
         Catch ex As Exception
-
+            huboError = True
         End Try
     End Sub
 
@@ -94,7 +98,8 @@ Public Class Funciones
             End If
 
         Catch ex As Exception
-
+            ' Sin la versión no se actualiza nada
+            VersionMD = -1
         End Try
 
         If VersionMD = 0 Then
@@ -233,6 +238,7 @@ Public Class Funciones
             End While
         End If
         reader.Close()
+        conn.Close()
         If Existe > 0 Then
             Session.Contents.RemoveAll()
             Session("md_usuarioAdmin") = CInt(Existe)
@@ -502,7 +508,7 @@ Public Class Funciones
             If paraModal Then
                 estilo = " style=""font-size: 8pt;"" "
             Else
-                If nomImagen.Length > 19 And nomImagen.Length <= 19 Then
+                If nomImagen.Length > 19 And nomImagen.Length <= 20 Then
                     estilo = " style=""font-size: 10pt;"" "
                 ElseIf nomImagen.Length > 20 Then
                     estilo = " style=""font-size: 8pt;"" "
@@ -564,7 +570,7 @@ Public Class Funciones
     End Function
     Function ImportarProductos()
         Dim Salida As Object = ""
-        cmd.CommandText = "INSERT MD_Productos(CodigoProductoCyravan, NombreProducto, CodigoGrupoCyravan, DescripcionProducto, ImagenProducto, OrdenEnPantalla, Color) SELECT CodigoProducto, MAX(NomProducto), MAX(G.CodigoGrupo), '', '', MAX(P.OrdenEnPantalla), MAX(CASE WHEN P.Color IS NULL THEN 0 ELSE P.Color END) FROM GrupoProductos G INNER JOIN Productos P ON G.IdGrupo = P.IdGrupo LEFT JOIN MD_Productos MD ON P.IdProducto = MD.IdProducto WHERE G.Inactivo <> 1 And P.Inactivo <> 1 AND MD.IdProducto IS NULL GROUP BY CodigoProducto; "
+        cmd.CommandText = "INSERT MD_Productos(CodigoProductoCyravan, NombreProducto, CodigoGrupoCyravan, DescripcionProducto, ImagenProducto, OrdenEnPantalla, Color) SELECT CodigoProducto, MAX(NomProducto), MAX(G.CodigoGrupo), '', '', MAX(P.OrdenEnPantalla), MAX(CASE WHEN P.Color IS NULL THEN 0 ELSE P.Color END) FROM GrupoProductos G INNER JOIN Productos P ON G.IdGrupo = P.IdGrupo LEFT JOIN MD_Productos MD ON P.CodigoProducto = MD.CodigoProductoCyravan WHERE G.Inactivo <> 1 And P.Inactivo <> 1 AND MD.IdProducto IS NULL GROUP BY CodigoProducto; "
         cmd.Connection = conn
         Try
             conn.Open()
@@ -585,6 +591,10 @@ Public Class Funciones
             Dim dirArchivos As String = Server.MapPath("~") & dirBaseImagenes
             Dim nomArchivo As String = Path.GetFileName(archivoImagen.FileName)
             Dim laRuta As String = dirArchivos & "\" & nomArchivo
+            ' Solo imágenes, las que lista TraeImagenes
+            If Array.IndexOf({".jpg", ".png", ".gif"}, Path.GetExtension(nomArchivo).ToLowerInvariant()) < 0 Then
+                Return "Error: solo se pueden subir imágenes .jpg, .png o .gif"
+            End If
             Try
                 archivoImagen.SaveAs(laRuta)
             Catch ex As Exception
@@ -596,8 +606,7 @@ Public Class Funciones
 
     Function SiguienteComanda() As Integer
         Dim orden As Integer = 0
-        cmd.CommandText = "UPDATE Numeros SET Valor = Valor + 1 WHERE IdNumero = 2; " &
-            "SELECT Valor FROM Numeros WHERE IdNumero = 2"
+        cmd.CommandText = "UPDATE Numeros SET Valor = Valor + 1 OUTPUT inserted.Valor WHERE IdNumero = 2"
         cmd.Connection = conn
         Try
             conn.Open()

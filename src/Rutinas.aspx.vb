@@ -15,6 +15,12 @@ Public Class Rutinas
             Response.Write("Error: falta el valor de queHago !!!")
         End If
 
+        ' Lo del administrador pide su sesión
+        If Session("md_usuarioAdmin") Is Nothing AndAlso Array.IndexOf({"importarGrupos", "importarProductos", "eliminaImagen", "leeImagenes", "subeImagen", "guardaParametro", "originalesGenerales", "originalesGrupos"}, queHago) >= 0 Then
+            Response.Write("Error: su sesión terminó, por favor vuelva a entrar al administrador.")
+            Exit Sub
+        End If
+
         Select Case queHago
             Case "checaClave"
                 Dim Clave As String = ""
@@ -92,7 +98,7 @@ Public Class Rutinas
             Case "actualizaMontoPreferencia"
                 Dim thePreference As New MercadoPago.Resources.Preference()
                 MercadoPago.SDK.CleanConfiguration()
-                MercadoPago.SDK.AccessToken = Request.Form("TokenMP")
+                MercadoPago.SDK.AccessToken = New CyravanDataSetTableAdapters.ParametrosTableAdapter().GetDataByUnParametro(402)(0)("Valor")
 
                 ' Crear objeto de preferencia
                 thePreference = New MercadoPago.Resources.Preference()
@@ -240,7 +246,7 @@ Public Class Rutinas
 
                 ' Lee los modificadores del Producto si hay
                 If Fila.Modificadores.Length > 0 Then
-                    filas = filas & "<span class=""modificadores"">" & Fila.Modificadores & "</span>"
+                    filas = filas & "<span class=""modificadores"">" & HttpUtility.HtmlEncode(Fila.Modificadores) & "</span>"
                 End If
             End If
             filas = filas & "</td>"
@@ -324,7 +330,6 @@ Public Class Rutinas
 
         AdaptadorParametros.Fill(Parametros)
         muestraFormaDePago = Parametros.FindByIdParametro(400).Valor = "S" And Parametros.FindByIdParametro(402).Valor.Length > 0
-        Dim tokenMP As String = Parametros.FindByIdParametro(402).Valor
 
         If muestraFormaDePago Then
             Dim AdaptadorDeParametros As New CyravanDataSetTableAdapters.ParametrosTableAdapter
@@ -343,7 +348,7 @@ Public Class Rutinas
                 If UnaMesa.Rows(0)("StatusMesa") <> 1 Then
                     Return laTabla
                 End If
-                Total = UnaMesa.Rows(0)("Total")
+                If Not IsDBNull(UnaMesa.Rows(0)("Total")) Then Total = UnaMesa.Rows(0)("Total")
             End If
 
             Dim laFila As String = ""
@@ -405,7 +410,6 @@ Public Class Rutinas
             If (totalPagado < Total) Then
                 laTabla = laTabla & "<div class=""row form-group"">" &
                                "<input type=""hidden"" id=""faltaPorPagar"" value=""" & Total - totalPagado & """>" &
-                               "<input type=""hidden"" id=""tokenMP"" value=""" & tokenMP & """>" &
                                "<div class=""col-lg-12 col-md-12 col-sm-12 text-center"">" &
                                     "<a id=""montosDelPago"" href=""#"" class=""btn btn-lg btn-primary"">Pagar</a>" &
                                "</div>" &
@@ -543,7 +547,7 @@ Public Class Rutinas
             End Select
         End If
 
-        ahorro = Precio2 - Math.Round(Precio2 / (1 + Iva))
+        ahorro = Precio2 - Math.Round(Precio2 / (1 + Iva), 2)
 
         Dim lasQuerys As String = ""
         Dim SiguienteComanda As Integer = f.SiguienteComanda()

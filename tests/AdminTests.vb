@@ -37,6 +37,7 @@ Public Class AdminTests
             For Each pagina In {"EditaGrupo.aspx", "EditaProducto.aspx", "EditaPromocion.aspx"}
                 Assert.EndsWith("/Admin.aspx", s.Respuesta(pagina).RequestMessage.RequestUri.AbsolutePath)
             Next
+            Assert.StartsWith("Error:", s.Rutina("guardaParametro", "IdGeneral", "2", "ValorParametro", "#654321"))
         Next
     End Sub
 
@@ -88,7 +89,10 @@ Public Class AdminTests
         lista = s.PostBack(Edita(s, "EditaGrupo.aspx", "IdGrupo", id), "EditaGrupo.aspx", "Borra")
         Assert.DoesNotContain("Especiales del día", lista)
 
-        s.PostBack(Edita(s, "EditaGrupo.aspx", "IdGrupo", bebidas), "EditaGrupo.aspx", "Guarda", "NombreGrupo", "Bebidas frías", "ABO", "O")
+        ' The POS stores Bebidas' colour as the number 255 (blue).
+        Dim edicion = Edita(s, "EditaGrupo.aspx", "IdGrupo", bebidas)
+        Assert.Contains("value=""#0000FF""", edicion)
+        s.PostBack(edicion, "EditaGrupo.aspx", "Guarda", "NombreGrupo", "Bebidas frías", "ABO", "O")
         Assert.Contains("Bebidas frías", s.Abre("Default.aspx"))
         Assert.Equal("", s.Rutina("originalesGrupos"))
         lista = s.Abre("Admin.aspx")
@@ -112,6 +116,13 @@ Public Class AdminTests
         Assert.Equal(id, IdDe(lista, "idproducto", "Refresco de toronja"))
         lista = s.PostBack(Edita(s, "EditaProducto.aspx", "IdProducto", id), "EditaProducto.aspx", "Borra")
         Assert.DoesNotContain("Refresco de toronja", lista)
+        ' A product deleted here comes back, once, with the next import, and no other is doubled.
+        s.PostBack(Edita(s, "EditaProducto.aspx", "IdProducto", IdDe(lista, "idproducto", "Guacamole")), "EditaProducto.aspx", "Borra")
+        Assert.Equal("", s.Rutina("importarProductos"))
+        lista = s.Abre("Admin.aspx")
+        For Each nombre In {"Guacamole", "Nachos", "Tacos al pastor", "Enchiladas"}
+            Assert.Single(Regex.Matches(lista, ">" & nombre & "<"))
+        Next
     End Sub
 
     <Fact>
@@ -123,6 +134,11 @@ Public Class AdminTests
         Assert.Equal("", s.Envia("Rutinas.aspx", forma))
         Assert.Contains("Imagenes/prueba.png", s.Abre("Admin.aspx"))
         Assert.Contains("Imagenes/prueba.png", s.Rutina("leeImagenes"))
+        Dim texto As New MultipartFormDataContent()
+        texto.Add(New StringContent("subeImagen"), "Accion")
+        texto.Add(New StringContent("no es imagen"), "archivo", "notas.txt")
+        Assert.StartsWith("Error:", s.Envia("Rutinas.aspx", texto))
+        Assert.False(File.Exists(Path.Combine(RaizDelSitio(), "Imagenes", "notas.txt")))
         Assert.Equal("", s.Rutina("eliminaImagen", "Archivo", "prueba.png"))
         Assert.DoesNotContain("prueba.png", s.Rutina("leeImagenes"))
         Assert.StartsWith("Error:", s.Rutina("eliminaImagen", "Archivo", "../Web.config"))

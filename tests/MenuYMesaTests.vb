@@ -88,9 +88,11 @@ Public Class MenuYMesaTests
         Dim modificadores = s.Rutina("traeModificadores", "IdProducto", "3")
         Assert.Contains("codigomodificador=""X1""", modificadores)
         Assert.Contains("Queso extra", modificadores)
+        ' The guest's browser sends the names as text, each with its own separator.
         Assert.Equal("", s.Rutina("meteProducto", "IdProducto", "3", "StatusMesaOriginal", "1",
-                                  "Modificadores[]", "Queso extra", "CodigosModificadores[]", "X1", "SobrePrecio", "15"))
-        Assert.Contains("Tacos al pastor<span class=""modificadores"">Queso extra</span></td><td class=""text-right"">$120.00</td><td class=""text-right"">$135.00</td>",
+                                  "Modificadores[]", " *Queso extra", "Modificadores[]", " *Aguacate & chile",
+                                  "CodigosModificadores[]", "X1", "CodigosModificadores[]", "X2", "SobrePrecio", "35"))
+        Assert.Contains("Tacos al pastor<span class=""modificadores""> *Queso extra *Aguacate &amp; chile</span></td><td class=""text-right"">$120.00</td><td class=""text-right"">$155.00</td>",
                         s.Rutina("traeMesa"))
     End Sub
 
@@ -129,17 +131,25 @@ Public Class MenuYMesaTests
     <Fact>
     Public Sub ElPagoConMercadoPagoSeRegistraUnaSolaVezYSoloAprobado()
         Dim s = EnLaMesa(2)
-        Assert.Contains("id=""montosDelPago""", s.Abre("Default.aspx"))
-        Dim direccion = s.Rutina("actualizaMontoPreferencia", "TokenMP", "TEST-0000-DEMO", "Consumo", "65", "Propina", "10")
+        Dim laMesa = s.Abre("Default.aspx")
+        Assert.Contains("id=""montosDelPago""", laMesa)
+        ' The restaurant's MercadoPago token stays on the server.
+        Assert.DoesNotContain("TEST-0000-DEMO", laMesa)
+        Dim direccion = s.Rutina("actualizaMontoPreferencia", "Consumo", "65", "Propina", "10")
         Assert.StartsWith(Sitio.Base & "Default.aspx?collection_status=pending&preference_id=", direccion)
         Dim preferencia = direccion.Substring(direccion.LastIndexOf("="c) + 1)
+        ' The payments MercadoPago would hold: 9001 approved for this preference (table 2), 9002 pending.
         Dim carpeta = Path.Combine(Environment.GetEnvironmentVariable("MERCADOPAGO_DIR"), "Pagos")
         Directory.CreateDirectory(carpeta)
-        File.WriteAllText(Path.Combine(carpeta, "9001.txt"), "Id=9001" & vbLf)
-        File.WriteAllText(Path.Combine(carpeta, "9002.txt"), "Id=9002" & vbLf)
+        File.WriteAllText(Path.Combine(carpeta, "9001.txt"), "Id=9001" & vbLf & "Status=approved" & vbLf & "ExternalReference=MD2" & vbLf)
+        File.WriteAllText(Path.Combine(carpeta, "9002.txt"), "Id=9002" & vbLf & "Status=pending" & vbLf & "ExternalReference=MD2" & vbLf)
 
         Dim pendiente = s.Abre("Default.aspx?collection_status=pending&collection_id=9002&preference_id=" & preferencia)
         Assert.DoesNotContain("<td>MercadoPago</td>", pendiente)
+        ' Table 2's payment coming back while this guest has table 1 open is not table 1's.
+        Assert.Contains("encabezadoMesa", s.Abre("Default.aspx?IdMesa=1"))
+        Assert.DoesNotContain("<td>MercadoPago</td>", s.Abre("Default.aspx?collection_status=approved&collection_id=9001&preference_id=" & preferencia))
+        s.Abre("Default.aspx?IdMesa=2")
         Dim aprobado = "Default.aspx?collection_status=approved&collection_id=9001&preference_id=" & preferencia
         Assert.Contains("<td>MercadoPago</td><td class=""text-right"">$65.00</td><td  class=""text-right"">$10.00</td>", s.Abre(aprobado))
         Dim otraVez = s.Abre(aprobado)

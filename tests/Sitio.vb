@@ -10,11 +10,12 @@ Public Class Sitio
         cliente = New HttpClient(New HttpClientHandler With {.CookieContainer = New Net.CookieContainer(), .AllowAutoRedirect = True}) With {.BaseAddress = New Uri(Base)}
     End Sub
 
-    ' The menu shows the MD_ tables, which start empty: the first load creates them and the admin imports the POS's.
+    ' The menu shows the MD_ tables, which start empty: the first load creates them and the admin signs in and imports the POS's.
     Public Shared Sub MenuImportado()
         If importado Then Return
         Dim s As New Sitio()
         s.Abre("Default.aspx")
+        s.EntraAdmin()
         s.Rutina("importarGrupos")
         s.Rutina("importarProductos")
         importado = True

@@ -122,7 +122,7 @@ $(function () {
         e.preventDefault();
         var monto = +$('#monto').val(), propina = +$('#propina').val() || 0, falta = +$('#faltaPorPagar').val();
         if (!(monto > 0) || monto > falta + 0.001 || propina < 0) { aviso('Error: revise el monto (máximo ' + falta.toFixed(2) + ') y la propina.', true); return; }
-        post({ Accion: 'actualizaMontoPreferencia', TokenMP: $('#tokenMP').val(), Consumo: monto.toFixed(2), Propina: propina.toFixed(2) }, function (r) {
+        post({ Accion: 'actualizaMontoPreferencia', Consumo: monto.toFixed(2), Propina: propina.toFixed(2) }, function (r) {
             if (r) location.href = r; else aviso('Error: no se recibió la dirección de pago.', true);
         });
     });

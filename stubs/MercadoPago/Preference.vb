@@ -62,17 +62,23 @@ Namespace MercadoPago.Resources
     ' A payment exists only when a test writes its file into Pagos/ (see SDK.vb).
     Public Class Payment
         Public Property Id As Long?
+        Public Property Status As MercadoPago.Common.PaymentStatus?
+        Public Property ExternalReference As String
 
         Public Shared Function Search(filters As Dictionary(Of String, String)) As List(Of Payment)
             Dim encontrados As New List(Of Payment)
             Dim buscado As String = Nothing
             If filters IsNot Nothing Then filters.TryGetValue("id", buscado)
             For Each archivo As String In Directory.GetFiles(MercadoPago.SDK.Carpeta("Pagos"), "*.txt")
+                Dim elPago As New Payment
                 For Each valor In MercadoPago.SDK.LeeValores(archivo)
-                    If valor.Key = "Id" AndAlso (buscado Is Nothing OrElse valor.Value.Trim() = buscado) Then
-                        encontrados.Add(New Payment With {.Id = Long.Parse(valor.Value.Trim())})
-                    End If
+                    Select Case valor.Key
+                        Case "Id" : elPago.Id = Long.Parse(valor.Value.Trim())
+                        Case "Status" : elPago.Status = [Enum].Parse(GetType(MercadoPago.Common.PaymentStatus), valor.Value.Trim())
+                        Case "ExternalReference" : elPago.ExternalReference = valor.Value.Trim()
+                    End Select
                 Next
+                If elPago.Id.HasValue AndAlso (buscado Is Nothing OrElse elPago.Id.Value.ToString() = buscado) Then encontrados.Add(elPago)
             Next
             Return encontrados
         End Function

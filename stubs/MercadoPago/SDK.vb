@@ -5,7 +5,9 @@
 '   Preferencias/<id>.txt  written by Preference.Save: lines "Clave=Valor", one "Item=" line
 '                          per item: Title|Quantity|CurrencyId|UnitPrice (invariant culture).
 '   Pagos/<id>.txt         written only by a test: lines "Clave=Valor"; "Id=<number>" is
-'                          required, Payment.Search finds the payment by it.
+'                          required, Payment.Search finds the payment by it; "Status=" (a
+'                          PaymentStatus name) and "ExternalReference=" as the service gives them.
+' Like the service, it refuses a call made without an access token.
 Namespace MercadoPago
     Public Class SDK
         Public Shared Property AccessToken As String
@@ -15,6 +17,7 @@ Namespace MercadoPago
         End Sub
 
         Friend Shared Function Carpeta(subcarpeta As String) As String
+            If String.IsNullOrEmpty(AccessToken) Then Throw New UnauthorizedAccessException("MercadoPago: no access token")
             Dim raiz As String = System.Configuration.ConfigurationManager.AppSettings("MercadoPagoCarpeta")
             If String.IsNullOrEmpty(raiz) Then raiz = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App_Data", "MercadoPago")
             Dim laCarpeta As String = Path.Combine(raiz, subcarpeta)
@@ -36,5 +39,11 @@ End Namespace
 Namespace MercadoPago.Common
     Public Enum CurrencyId
         MXN
+    End Enum
+
+    Public Enum PaymentStatus
+        pending
+        approved
+        rejected
     End Enum
 End Namespace

@@ -51,7 +51,7 @@ INSERT INTO Parametros VALUES (4, 'Inicio del servicio', '00:00'), (5, 'Fin del 
 INSERT INTO GrupoProductos VALUES
   (1, 'ENT', 'Entradas', 'A', 1, NULL, 0, NULL, NULL, NULL),
   (2, 'PLA', 'Platos fuertes', 'A', 2, 16711680, 0, NULL, NULL, NULL),
-  (3, 'BEB', 'Bebidas', 'B', 1, NULL, 0, NULL, NULL, NULL),
+  (3, 'BEB', 'Bebidas', 'B', 1, 255, 0, NULL, NULL, NULL),
   (4, 'DES', 'Desayunos', 'A', 3, NULL, 0, '2006-01-01 07:00:00', '2006-01-01 11:59:00', '1111100'),
   (5, 'PAQ', 'Paquetes', 'A', 4, NULL, 0, NULL, NULL, NULL),
   (6, 'POS', 'Postres de temporada', 'O', 5, NULL, 1, NULL, NULL, NULL),
@@ -71,7 +71,7 @@ INSERT INTO GruposPaquete VALUES (1, 8, 'Entrada', 1, 1), (2, 8, 'Plato fuerte',
 INSERT INTO ProductosGrupoPaquete VALUES (1, 1), (1, 2), (2, 3), (2, 4);
 INSERT INTO GruposModificadores VALUES (1, 'Salsa', 0, 0), (2, 'Extras', 0, 2);
 INSERT INTO Modificadores VALUES ('S1', 1, 'Salsa verde', NULL), ('S2', 1, 'Salsa roja', 0),
-  ('X1', 2, 'Queso extra', 15), ('X2', 2, 'Aguacate', 20);
+  ('X1', 2, 'Queso extra', 15), ('X2', 2, 'Aguacate & chile', 20);
 INSERT INTO ModificadoresProductos VALUES (3, 1), (3, 2);
 -- One discount of each type, valid all day every day: 1 amount, 2 percent, 3 "x for y" (2x1).
 INSERT INTO DescuentosPorHorario VALUES

@@ -263,6 +263,7 @@ Class Batch
         s = Regex.Replace(s, "^INSERT\s+(?!INTO\b)", "INSERT INTO ", I)
         s = Regex.Replace(s, "^ALTER\s+TABLE\s+(\w+)\s+ADD\s+(?!COLUMN\b)", "ALTER TABLE $1 ADD COLUMN ", I)
         s = Regex.Replace(s, "\(\s*max\s*\)", "(2147483647)", I)
+        s = Regex.Replace(s, "^(UPDATE\s.+?)\s+OUTPUT\s+inserted\.(\w+)\s+(WHERE\s.+)$", "$1 $3 RETURNING $2", I Or RegexOptions.Singleline)
         If Regex.IsMatch(s, "^CREATE\s+TABLE\b", I) Then
             Dim ident = Regex.IsMatch(s, "\bIDENTITY\s*\(", I)
             s = Regex.Replace(s, "\bint\s+IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)", "integer PRIMARY KEY AUTOINCREMENT", I)
