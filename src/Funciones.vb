@@ -21,6 +21,7 @@ Public Class Funciones
     Private laImagen As String = ""
     Private elColor As String = ""
     Private huboError As Boolean = False
+    Private patronArchivo As String() = {"*.jpg", "*.png", "*.gif"}
 
     Public ReadOnly Property ChecaVersion As String
         Get
@@ -490,7 +491,6 @@ Public Class Funciones
 
     Function TraeImagenes(Optional paraModal As Boolean = False) As String
         Dim laSalida As String = ""
-        Dim patronArchivo As String() = {"*.jpg", "*.png", "*.gif"}
         Dim lasImagenes As New ArrayList
         Dim conteoImagenes As Integer = -1
         Dim dirImagen As String = Server.MapPath("~") & dirBaseImagenes
@@ -592,7 +592,7 @@ Public Class Funciones
             Dim nomArchivo As String = Path.GetFileName(archivoImagen.FileName)
             Dim laRuta As String = dirArchivos & "\" & nomArchivo
             ' Solo imágenes, las que lista TraeImagenes
-            If Array.IndexOf({".jpg", ".png", ".gif"}, Path.GetExtension(nomArchivo).ToLowerInvariant()) < 0 Then
+            If Array.IndexOf(patronArchivo, "*" & Path.GetExtension(nomArchivo).ToLowerInvariant()) < 0 Then
                 Return "Error: solo se pueden subir imágenes .jpg, .png o .gif"
             End If
             Try
