@@ -96,7 +96,7 @@ Public Class Rutinas
             Case "traeMesa"
                 Response.Write(LeeMesa(Session("md_elIdMesa"), Request.Url.AbsoluteUri.Replace("Rutinas.aspx", "Default.aspx")))
             Case "actualizaMontoPreferencia"
-                Dim thePreference As New MercadoPago.Resources.Preference()
+                Dim thePreference As MercadoPago.Resources.Preference
                 MercadoPago.SDK.CleanConfiguration()
                 MercadoPago.SDK.AccessToken = New CyravanDataSetTableAdapters.ParametrosTableAdapter().GetDataByUnParametro(402)(0)("Valor")
 
@@ -107,8 +107,7 @@ Public Class Rutinas
                 thePreference.ExternalReference = "MD" & Session("md_elIdMesa")
 
                 ' Agregar Consumo
-                Dim itemConsumo As New MercadoPago.DataStructures.Preference.Item
-                itemConsumo = New MercadoPago.DataStructures.Preference.Item()
+                Dim itemConsumo As New MercadoPago.DataStructures.Preference.Item()
                 itemConsumo.Title = "Mi consumo"
                 itemConsumo.Quantity = 1
                 itemConsumo.CurrencyId = MercadoPago.Common.CurrencyId.MXN
@@ -146,7 +145,7 @@ Public Class Rutinas
     End Sub
 
     Private Function checaClave(Clave As String) As String
-        Dim m As String = "Error: la clave proporcionada es incorrecta, por favor vuelva a intentar !!!"
+        Dim mensaje As String = "Error: la clave proporcionada es incorrecta, por favor vuelva a intentar !!!"
         Dim AdaptadorMesas As New CyravanDataSetTableAdapters.MesasTableAdapter
         Dim idMesa As Integer = 0
 
@@ -157,19 +156,19 @@ Public Class Rutinas
 
                 If AdaptadorMesas.ScalarQueryChecaMesa(idMesa) = Clave Then
                     Session("md_elIdMesa") = idMesa
-                    m = ""
+                    mensaje = ""
                 End If
             End If
         End If
 
-        Return m
+        Return mensaje
     End Function
 
     Public Function LeeMesa(ByVal esteIdMesa As Integer, ByVal laURL As String) As String
         Dim miMenu As String
         Dim filas As String = ""
         Dim primerReg As Boolean = False
-        Dim e As String = "$0.00"
+        Dim elTotal As String = "$0.00"
         Dim perteneceAPaquete As Boolean
         Dim pintaDePaquete As String
 
@@ -196,7 +195,7 @@ Public Class Rutinas
                 "</div>"
 
                 If Not IsDBNull(Fila.Item("Total")) Then
-                    e = FormatCurrency(Fila.Total, 2)
+                    elTotal = FormatCurrency(Fila.Total, 2)
                 End If
 
                 miMenu = miMenu & "<input type=""hidden"" id=""precioespecial"" value="""
@@ -304,7 +303,7 @@ Public Class Rutinas
                     "<tfoot>" &
                         "<tr>" &
                             "<td colspan=""3"" class=""text-right""><h4>Total:</h4></td>" &
-                            "<td class=""text-right""><h4>" & e & "</h4></td>" &
+                            "<td class=""text-right""><h4>" & elTotal & "</h4></td>" &
                         "</tr>" &
                     "</tfoot>" &
                 "</table>" &
