@@ -204,7 +204,7 @@ Public Class _Default
                     Dim colorTemp As String = ""
                     Try
                         colorTemp = renglon.Color
-                        Dim algo As Integer = Val(colorTemp.Replace("#", "&H"))
+                        Dim colorComoNumero As Integer = Val(colorTemp.Replace("#", "&H"))
                         color = colorTemp
                     Catch ex As Exception
                         color = ""
@@ -252,10 +252,10 @@ Public Class _Default
                             "<div class=""card"" >"
             textoHtml += "<a href=""#"" style=""text-decoration: none;"" "
             If IsDBNull(renglon("EsPaquete")) = False Then
-                textoHtml += " espaquete = """ & CType(renglon.EsPaquete, String) & """ "
+                textoHtml += " espaquete = """ & renglon.EsPaquete & """ "
             End If
             textoHtml += " tienemodificadores=""" + CType(renglon.TieneModificadores, String) + """ " +
-                             "idproducto=""" & CType(renglon.IdProductoCyravan, Integer) & """ " +
+                             "idproducto=""" & renglon.IdProductoCyravan & """ " +
                              "precio=""" + CType(renglon.Precio, String) + """ "
             If Session("md_elIdMesa") Is Nothing = False Then
                 textoHtml = textoHtml + " name=""ordenar"" "
@@ -275,7 +275,7 @@ Public Class _Default
                                     """ alt=""Imagen"" class=""card-img-top"" style=""object-fit: cover; height: 270px;"">"
             textoHtml += "<div class=""card-body"">" +
                                     "<h5 class=""card-title"">" + renglon.NombreProducto
-            renglonesDescuentos = TbCyravan_DescuentosPorHorario.Select("IdProducto = " & CType(renglon.IdProductoCyravan, Integer))
+            renglonesDescuentos = TbCyravan_DescuentosPorHorario.Select("IdProducto = " & renglon.IdProductoCyravan)
             If renglonesDescuentos.Count > 0 Then
                 Dim unRen As DataRow
                 unRen = renglonesDescuentos(0)

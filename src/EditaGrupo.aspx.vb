@@ -14,11 +14,11 @@ Public Class EditaGrupo
             Dim generalesTA As New MenuDigitalTableAdapters.MD_GeneralesTableAdapter
             Dim generalesDT As New MenuDigital.MD_GeneralesDataTable
             generalesTA.Fill(generalesDT)
-            Dim cyraVanGruposTA As New CybeMex.CyravanDataSetTableAdapters.GrupoProductosTableAdapter
-            Dim cyraVanGruposDT As New CybeMex.CyravanDataSet.GrupoProductosDataTable
-            cyraVanGruposTA.Fill(cyraVanGruposDT)
+            Dim cyravanGruposTA As New CybeMex.CyravanDataSetTableAdapters.GrupoProductosTableAdapter
+            Dim cyravanGruposDT As New CybeMex.CyravanDataSet.GrupoProductosDataTable
+            cyravanGruposTA.Fill(cyravanGruposDT)
             CodigoGrupoCyravan.Items.Clear()
-            For Each UnGrupoRow As CyravanDataSet.GrupoProductosRow In cyraVanGruposDT.Rows
+            For Each UnGrupoRow As CyravanDataSet.GrupoProductosRow In cyravanGruposDT.Rows
                 CodigoGrupoCyravan.Items.Add(New ListItem(UnGrupoRow.NombreCompleto, UnGrupoRow.CodigoGrupo))
             Next
             IdGrupo.Text = esteIdGrupo

@@ -90,11 +90,11 @@ Public Class EditaProducto
         If OrdenEnPantalla.Text.Length = 0 Then
             OrdenEnPantalla.Text = "1"
         End If
-        Dim aqui As Integer = 0
+        Dim sinColor As Integer = 0
         If EsteIdProducto = 0 Then
-            prodsTA.Insert(CodigoProductoCyravan.SelectedValue, NombreProducto.Text, CodigoGrupoCyravan.SelectedValue, DescripcionProducto.Text, ImagenProducto.Text, aqui, OrdenEnPantalla.Text, Inactivo.Checked)
+            prodsTA.Insert(CodigoProductoCyravan.SelectedValue, NombreProducto.Text, CodigoGrupoCyravan.SelectedValue, DescripcionProducto.Text, ImagenProducto.Text, sinColor, OrdenEnPantalla.Text, Inactivo.Checked)
         Else
-            prodsTA.Update(CodigoProductoCyravan.SelectedValue, NombreProducto.Text, CodigoGrupoCyravan.SelectedValue, DescripcionProducto.Text, ImagenProducto.Text, aqui, OrdenEnPantalla.Text, Inactivo.Checked, EsteIdProducto, CodigoProductoCyravan.SelectedValue)
+            prodsTA.Update(CodigoProductoCyravan.SelectedValue, NombreProducto.Text, CodigoGrupoCyravan.SelectedValue, DescripcionProducto.Text, ImagenProducto.Text, sinColor, OrdenEnPantalla.Text, Inactivo.Checked, EsteIdProducto, CodigoProductoCyravan.SelectedValue)
         End If
         Response.Redirect("~/Admin.aspx#productos")
     End Sub
