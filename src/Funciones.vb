@@ -50,13 +50,13 @@ Public Class Funciones
             Dim aVerActual = My.Settings.Version.Split(".")
             Dim aVerNueva = laVersion.Split(".")
             Dim aPotencia As Integer = 6
-            For Each vvv As String In aVerActual
-                verActual += (CInt(vvv) * 10 ^ aPotencia)
+            For Each numeroVersion As String In aVerActual
+                verActual += (CInt(numeroVersion) * 10 ^ aPotencia)
                 aPotencia -= 2
             Next
             aPotencia = 6
-            For Each vvv As String In aVerNueva
-                verNueva += (CInt(vvv) * 10 ^ aPotencia)
+            For Each numeroVersion As String In aVerNueva
+                verNueva += (CInt(numeroVersion) * 10 ^ aPotencia)
                 aPotencia -= 2
             Next
 

@@ -359,23 +359,23 @@ Public Class Rutinas
 
             Dim totalPagado As Double = 0
             Dim totalPropina As Double = 0
-            Dim totalese As Double
+            Dim totalDelPago As Double
             For Each Mesa As CyravanDataSet.PagosDeUnaMesaRow In MesasPagos.Rows
                 laFila = laFila & "<tr>" &
                 "<td>" & Mesa.NombreFPago & "</td>" &
                 "<td class=""text-right"">" & Mesa.Monto.ToString("C2") & "</td>" &
                 "<td  class=""text-right"">"
 
-                totalese = Mesa.Monto
+                totalDelPago = Mesa.Monto
 
                 If Not IsDBNull(Mesa.Item("Propina")) Then
                     laFila = laFila & Mesa.Propina.ToString("C2")
                     totalPropina = totalPropina + Mesa.Propina
-                    totalese = totalese + Mesa.Propina
+                    totalDelPago = totalDelPago + Mesa.Propina
                 End If
 
                 laFila = laFila & "</td>" &
-                    "<td  class=""text-right"">" & totalese.ToString("C2") & "</td>" &
+                    "<td  class=""text-right"">" & totalDelPago.ToString("C2") & "</td>" &
                 "</tr>"
 
                 totalPagado = totalPagado + Mesa.Monto
